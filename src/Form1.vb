@@ -65,7 +65,9 @@ Public Class Form1
     Private Sub RemoveTabToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles RemoveTabToolStripMenuItem.Click
         ' Keeps at least one tab, so SelectedTab is never Nothing in the handlers.
         If TabControl1.TabPages.Count = 1 Then Return
+        Dim page As TabPage = TabControl1.SelectedTab
         TabControl1.TabPages.RemoveAt(TabControl1.SelectedIndex)
+        page.Dispose()
         TabControl1.SelectTab(TabControl1.TabPages.Count - 1)
         i -= 1
     End Sub

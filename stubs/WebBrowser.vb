@@ -132,6 +132,11 @@ Namespace Mono.WebKit
             Status("Stopped")
         End Sub
 
+        ' Mono's control shuts its engine down when it is disposed.
+        Public Sub Shutdown()
+            [Stop]()
+        End Sub
+
         Public ReadOnly Property CanGoBack As Boolean
             Get
                 Return Current > 0

@@ -107,6 +107,18 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
+    Public Sub RemovedTabStopsLoadingItsPage()
+        Window.AddTabToolStripMenuItem.PerformClick()
+        WaitFor(Function() TabTitle() = "Home")
+        Visit(Page("a.html", "Page A"))
+        Window.RemoveTabToolStripMenuItem.PerformClick()
+        Window.ToolStripProgressBar1.Value = 0
+        Threading.Thread.Sleep(300)
+        Application.DoEvents()
+        Assert.Equal(0, Window.ToolStripProgressBar1.Value)
+    End Sub
+
+    <Fact>
     Public Sub LoadFillsTheProgressBarAndShowsTheStatus()
         WaitFor(Function() Window.ToolStripStatusLabel1.Text = "Done")
         Assert.True(Window.ToolStripProgressBar1.Value > 0)
